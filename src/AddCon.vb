@@ -12,22 +12,22 @@ Public Class AddCon
     ''' </summary>
     Public Sub New(ByVal ConnName As String)
         InitializeComponent()
-        Dim ds As New DataSet
-        ds.ReadXml(".\record.xml")
-        If ds.Tables.Count = 0 Then Return
-        For Each drData As DataRow In ds.Tables("record").Rows
-            If drData("ConnName") = ConnName Then
-                ID = drData("ID")
-                txtConnName.Text = drData("ConnName")
-                txtHostName.Text = drData("HostName")
-                txtDataBase.Text = drData("DataBase")
-                txtPortNo.Text = drData("PortNo")
-                txtUserID.Text = drData("UserID")
-                txtPassWord.Text = drData("PassWord")
-                Exit For
-            End If
-        Next
-        ds.Dispose()
+        Using ds As New DataSet
+            ds.ReadXml(".\record.xml")
+            If ds.Tables.Count = 0 Then Return
+            For Each drData As DataRow In ds.Tables("record").Rows
+                If drData("ConnName") = ConnName Then
+                    ID = drData("ID")
+                    txtConnName.Text = drData("ConnName")
+                    txtHostName.Text = drData("HostName")
+                    txtDataBase.Text = drData("DataBase")
+                    txtPortNo.Text = drData("PortNo")
+                    txtUserID.Text = drData("UserID")
+                    txtPassWord.Text = drData("PassWord")
+                    Exit For
+                End If
+            Next
+        End Using
     End Sub
 
     Private Sub btnNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNew.Click
