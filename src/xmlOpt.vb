@@ -39,14 +39,15 @@ Public Class xmlOpt
     ''' <param name="PassWord"></param>
     ''' <remarks></remarks>
     Public Sub xmlWrite(ByVal ConnName As String, ByVal HostName As String, ByVal DataBase As String, ByVal PortNo As String, ByVal UserID As String, ByVal PassWord As String)
-        ' Overwrites the file with a single Record that has no ID attribute, so ModifyNode and
-        ' DeleteNode cannot match it.
+        ' Overwrites the file with a single Record, with an ID as CreateXml gives it, so
+        ' ModifyNode and DeleteNode can match it.
         Dim xmlWSet As New XmlWriterSettings
         xmlWSet.Indent = True
         xmlWSet.NewLineOnAttributes = True
         Using xmlW As XmlWriter = XmlWriter.Create(".\record.xml", xmlWSet)
             xmlW.WriteStartElement("Table1")
             xmlW.WriteStartElement("Record")
+            xmlW.WriteAttributeString("ID", Guid.NewGuid.ToString.ToUpper)
             xmlW.WriteElementString("ConnName", ConnName)
             xmlW.WriteElementString("HostName", HostName)
             xmlW.WriteElementString("DataBase", DataBase)
@@ -133,8 +134,8 @@ Public Class xmlOpt
     Public Sub ModifyNode(ByVal ConnName As String, ByVal HostName As String, ByVal DataBase As String, ByVal PortNo As String, ByVal UserID As String, ByVal PassWord As String, ByVal id As String)
         Try
             rootNode = XElement.Load(path)
-            ' Exact, case-sensitive match on ID, so pass the upper-case form; a Record without an
-            ' ID attribute makes the query throw.
+            ' Exact, case-sensitive match on ID, so pass the upper-case form; every Record this
+            ' class writes has an ID attribute.
             Dim xel1 = From traget As XElement In rootNode.Descendants("Record")
                      Where traget.Attribute("ID").Value = id
                      Select traget
@@ -213,12 +214,12 @@ Public Class BaseXML
         If Not fi.Exists Then
             Return Activator.CreateInstance(newtype)
         End If
-        Dim stream As FileStream = New FileStream(filename, FileMode.Open)
-        ' The caller casts the result; newtype must match the file's root element or
-        ' deserialisation throws.
-        Dim obj As Object = Load(stream, newtype)
-        stream.Close()
-        Return obj
+        Using stream As FileStream = New FileStream(filename, FileMode.Open)
+            ' The caller casts the result; newtype must match the file's root element or
+            ' deserialisation throws, and the file is closed either way.
+            Dim obj As Object = Load(stream, newtype)
+            Return obj
+        End Using
     End Function
 
     Private Shared Function Load(ByVal stream As Stream, ByVal newtype As Type) As Object

@@ -87,6 +87,12 @@ Public Class ConnectionTests
             Assert.Equal({ids(1), ids(2)}, Records.Select(Function(r) r.Attribute("ID").Value))
             Assert.Empty(modal.Messages)
         End Using
+        Dim xml As New xmlOpt
+        xml.xmlWrite("written", Host, DataBase, Port, User, User)
+        xml.AppendNode("appended", Host, DataBase, Port, User, User)
+        xml.ModifyNode("kept", Host, DataBase, Port, User, User, Records(0).Attribute("ID").Value)
+        xml.DeleteNode(Records(1).Attribute("ID").Value)
+        Assert.Equal({"kept"}, Records.Select(Function(r) r.Element("ConnName").Value))
     End Sub
 
     <Fact>
