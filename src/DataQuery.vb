@@ -45,8 +45,10 @@ Public Class DataQuery
             If My.Computer.FileSystem.FileExists(".\record.xml") Then
                 ds = New DataSet
                 ds.ReadXml(".\record.xml")
-                ' Returning here skips setting the date label.
+                ' Returning here skips setting the date label. The list is emptied, as the last
+                ' connection may just have been deleted.
                 If ds.Tables.Count = 0 Then
+                    cboName.DataSource = Nothing
                     MsgBox("还没有连接点，请添加")
                     Return
                 End If
@@ -117,8 +119,9 @@ Public Class DataQuery
 
 
     Private Sub cboName_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboName.SelectedIndexChanged
-        ' Index 0 is the placeholder, so all dependent lists and the grid are cleared.
-        If cboName.SelectedIndex = 0 Then
+        ' Index 0 is the placeholder, and -1 an empty list, so all dependent lists and the grid
+        ' are cleared.
+        If cboName.SelectedIndex <= 0 Then
             ToolStripStatus.Text = "Ready"
             cboDB.Items.Clear()
             cboTable.Items.Clear()

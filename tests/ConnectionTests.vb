@@ -93,6 +93,15 @@ Public Class ConnectionTests
         xml.ModifyNode("kept", Host, DataBase, Port, User, User, Records(0).Attribute("ID").Value)
         xml.DeleteNode(Records(1).Attribute("ID").Value)
         Assert.Equal({"kept"}, Records.Select(Function(r) r.Element("ConnName").Value))
+        Using modal As New Modal(delete), main As New DataQuery
+            main.Show()
+            main.cboName.SelectedIndex = 1
+            main.连接设置ToolStripMenuItem1.PerformClick()
+            Activated(main)
+            Assert.Empty(main.cboName.Items)
+            main.连接设置ToolStripMenuItem1.PerformClick()
+            Assert.Equal({"还没有连接点，请添加", "无连接,请添加"}, modal.Messages)
+        End Using
     End Sub
 
     <Fact>
