@@ -602,15 +602,15 @@ Public Class DataQuery
     End Sub
 
     Private Sub chkOutputFiled_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkOutputFiled.SelectedIndexChanged
-        ' With empty SQL text, a template ending in "Where " is built from the current schema and
-        ' table.
-        If txtInputSql.Text.Trim = Nothing Then
+        ' The keyword From is found in any case, but not inside a name such as FROM_DATE.
+        Dim keyword As RegularExpressions.Match = RegularExpressions.Regex.Match(txtInputSql.Text, "\bFrom\b", RegularExpressions.RegexOptions.IgnoreCase)
+        ' With empty SQL text, or text without From, a template ending in "Where " is built from
+        ' the current schema and table.
+        If txtInputSql.Text.Trim = Nothing OrElse Not keyword.Success Then
             txtInputSql.Text = "Select " & Optfileds(chkOutputFiled) & " From " & cboDB.SelectedItem.ToString.Trim & "." & cboTable.SelectedItem.ToString.Trim & " Where "
         Else
-            ' IndexOf is case-sensitive, so only the spelling From is found; the select list is
-            ' replaced and the rest of the text is kept.
-            Dim int As Integer = txtInputSql.Text.IndexOf("From")
-            Dim subsql As String = txtInputSql.Text.Substring(int)
+            ' The select list is replaced and the rest of the text, from the keyword on, is kept.
+            Dim subsql As String = txtInputSql.Text.Substring(keyword.Index)
             txtInputSql.Text = "Select " & Optfileds(chkOutputFiled) & " " & subsql
         End If
     End Sub

@@ -62,6 +62,12 @@ Public Class DatabaseTests
             main.chkOutputFiled.SetItemChecked(0, False)
             main.chkOutputFiled.SelectedIndex = 0
             Assert.Equal("Select SCORE From T_PICK.PERSON Where ID=1", main.txtInputSql.Text)
+            main.txtInputSql.Text = "select * from t_pick.person"
+            main.chkOutputFiled.SelectedIndex = 1
+            Assert.Equal("Select SCORE from t_pick.person", main.txtInputSql.Text)
+            main.txtInputSql.Text = "select"
+            main.chkOutputFiled.SelectedIndex = 2
+            Assert.Equal("Select SCORE From T_PICK.PERSON Where ", main.txtInputSql.Text)
         End Using
     End Sub
 
