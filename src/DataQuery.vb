@@ -357,13 +357,20 @@ Public Class DataQuery
                 Windows.Forms.Application.DoEvents()
                 ' Extra conditions apply only to typed values; choosing the file option disables
                 ' txtother.
-                If txtother.Text.Trim = Nothing Then
-                    GetResults(Myfile.FileName)
-                Else
-                    getOtherResults(Myfile.FileName)
-                End If
-                lblStatus.Visible = False
-                MsgBox("保存成功")
+                Try
+                    If txtother.Text.Trim = Nothing Then
+                        GetResults(Myfile.FileName)
+                    Else
+                        getOtherResults(Myfile.FileName)
+                    End If
+                    lblStatus.Visible = False
+                    MsgBox("保存成功")
+                Catch ex As Exception
+                    ' A database error stops the look-up; its message is shown instead.
+                    Me.Cursor = Cursors.Default
+                    lblStatus.Visible = False
+                    MsgBox(ex.Message)
+                End Try
             End If
         Else
             If txtSelectValueFile.Text = Nothing Then
@@ -389,9 +396,14 @@ Public Class DataQuery
                     If Myfile.ShowDialog() = Windows.Forms.DialogResult.OK Then
                         lblStatus.Visible = True
                         Windows.Forms.Application.DoEvents()
-                        GetResults(Myfile.FileName)
-                        lblStatus.Visible = False
-                        MsgBox("保存成功")
+                        Try
+                            GetResults(Myfile.FileName)
+                            lblStatus.Visible = False
+                            MsgBox("保存成功")
+                        Catch ex As Exception
+                            lblStatus.Visible = False
+                            MsgBox(ex.Message)
+                        End Try
                     End If
                 Else
                     MsgBox("文件为空")

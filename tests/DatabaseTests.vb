@@ -168,6 +168,14 @@ Public Class DatabaseTests
                                         End Sub))
             Assert.Equal("查询关键字段数和查询值不符", said(Sub() main.txtInputValue.Text = "1,ann"))
             Assert.Equal("请选择输出字段", said(Sub() main.txtInputValue.Text = "1"))
+            main.chkOutputFiled.SetItemChecked(0, True)
+            main.txtInputValue.Text = "x"
+            Using modal As New Modal(Modal.FileName(Path.Combine(NewFolder(), "out.txt")))
+                main.btnsubmit.PerformClick()
+                Assert.DoesNotContain("保存成功", modal.Messages.Single())
+            End Using
+            Assert.False(main.lblStatus.Visible)
+            Assert.Equal(Cursors.Default, main.Cursor)
         End Using
     End Sub
 
