@@ -454,12 +454,12 @@ Public Class DataQuery
                         ' values line up.
                         SteWrite.WriteLine(Optfileds(chkOutputFiled))
                         For i As Integer = 0 To txtInputValue.Lines.Count - 1
-                            ' Blank or whitespace-only lines are skipped.
-                            If txtInputValue.Lines(i).ToString.Trim <> Nothing Then
+                            ' Blank or whitespace-only lines, and lines with fewer values than
+                            ' keys, are skipped.
+                            If txtInputValue.Lines(i).ToString.Trim <> Nothing AndAlso txtInputValue.Lines(i).Split(",").Length >= mySQL2.Length Then
                                 Dim strAarry As String() = txtInputValue.Lines(i).Split(",")
-                                ' The bound comes from the first line, so every later line needs
-                                ' at least that many values; a shorter line makes strAarry(j)
-                                ' throw.
+                                ' The bound comes from the first line, which btnsubmit checked
+                                ' holds one value per key; extra values on a later line are left out.
                                 For j As Integer = 0 To (txtInputValue.Lines(0).ToString.Split(",").Length - 1)
                                     objData.Command.Parameters(mySQL2(j)).Value = strAarry(j).ToString.Trim
                                 Next j
@@ -520,25 +520,28 @@ Public Class DataQuery
                                 While OutPut IsNot Nothing
                                     ' The line is split before the row loop because OutPut is
                                     ' reused for each output row below and then reloaded from the
-                                    ' file.
+                                    ' file. As with typed values, blank lines and lines with fewer
+                                    ' values than keys are skipped, and extra values left out.
                                     str = OutPut.Split(",")
-                                    For t As Integer = 0 To ((OutPut.Split(",")).Length - 1)
-                                        .Command.Parameters(mySQL2(t)).Value = str(t).ToString.Trim
-                                    Next
-                                    MydbReader = .Command.ExecuteReader
-                                    ' Values are written as they come; any comma inside a value
-                                    ' shifts the columns.
-                                    While MydbReader.HasRows AndAlso MydbReader.Read()
-                                        OutPut = Nothing
-                                        For m As Integer = 0 To MydbReader.FieldCount - 1
-                                            OutPut &= MydbReader.Item(m).ToString & ","
+                                    If OutPut.Trim <> Nothing AndAlso str.Length >= mySQL2.Length Then
+                                        For t As Integer = 0 To mySQL2.Length - 1
+                                            .Command.Parameters(mySQL2(t)).Value = str(t).ToString.Trim
                                         Next
-                                        OutPut = OutPut.Substring(0, OutPut.Length - 1)
-                                        SteWrite.WriteLine(OutPut)
-                                        OutPut = Nothing
-                                    End While
-                                    MydbReader.Close()
-                                    MydbReader = Nothing
+                                        MydbReader = .Command.ExecuteReader
+                                        ' Values are written as they come; any comma inside a value
+                                        ' shifts the columns.
+                                        While MydbReader.HasRows AndAlso MydbReader.Read()
+                                            OutPut = Nothing
+                                            For m As Integer = 0 To MydbReader.FieldCount - 1
+                                                OutPut &= MydbReader.Item(m).ToString & ","
+                                            Next
+                                            OutPut = OutPut.Substring(0, OutPut.Length - 1)
+                                            SteWrite.WriteLine(OutPut)
+                                            OutPut = Nothing
+                                        End While
+                                        MydbReader.Close()
+                                        MydbReader = Nothing
+                                    End If
                                     OutPut = Readfile.ReadLine
                                 End While
                             End Using
@@ -566,7 +569,7 @@ Public Class DataQuery
                 Using SteWrite As New IO.StreamWriter(path)
                     SteWrite.WriteLine(Optfileds(chkOutputFiled))
                     For i As Integer = 0 To txtInputValue.Lines.Count - 1
-                        If txtInputValue.Lines(i).ToString.Trim <> Nothing Then
+                        If txtInputValue.Lines(i).ToString.Trim <> Nothing AndAlso txtInputValue.Lines(i).Split(",").Length >= chkQueryFIiled.CheckedItems.Count Then
                             Dim strAarry As String() = txtInputValue.Lines(i).Split(",")
                             mySQL = "Select " & Optfileds(chkOutputFiled) & " From " & cboDB.SelectedItem.ToString.Trim & "." & Trim(cboTable.SelectedItem) & " where "
                             For j As Integer = 0 To chkQueryFIiled.CheckedItems.Count - 1
@@ -584,8 +587,8 @@ Public Class DataQuery
                             For j As Integer = 0 To chkQueryFIiled.CheckedItems.Count - 1
                                 arrC = chkQueryFIiled.CheckedItems(j).ToString.Split("()")
                                 objData.AddParameter(arrC(0).ToString, Nothing)
-                                ' Values are taken by key position, so a line needs at least as
-                                ' many values as there are checked keys.
+                                ' Values are taken by key position; a line with fewer values
+                                ' than checked keys was skipped above.
                                 objData.Command.Parameters(arrC(0).ToString).Value = strAarry(j).Trim
                             Next j
                             MydbReader = objData.Command.ExecuteReader

@@ -137,7 +137,7 @@ Public Class DatabaseTests
     Public Sub TwoKeysBindTheirValuesInOrder()
         People("t_twokeys", "ann", "bob", "bob")
         Using main = Browse("t_twokeys")
-            Assert.Equal({"ID", "3"}, Submit(main, {0, 1}, "3, bob" & vbCrLf & "1,bob", {0}))
+            Assert.Equal({"ID", "3"}, Submit(main, {0, 1}, "3, bob" & vbCrLf & "2" & vbCrLf & "1,bob", {0}))
         End Using
     End Sub
 
@@ -146,7 +146,7 @@ Public Class DatabaseTests
         People("t_other", "ann", "bob", "cid", "bob")
         Using main = Browse("t_other")
             main.txtother.Text = "score > 3"
-            Assert.Equal({"ID", "4"}, Submit(main, {1}, "bob" & vbCrLf & "ann", {0}))
+            Assert.Equal({"ID", "4"}, Submit(main, {0, 1}, "2,bob" & vbCrLf & "1" & vbCrLf & "4,bob", {0}))
         End Using
     End Sub
 
@@ -183,14 +183,14 @@ Public Class DatabaseTests
     Public Sub ValueFileWritesEveryMatchingRow()
         People("t_file", "ann", "bob", "cid")
         Dim values = Path.Combine(NewFolder(), "values.txt")
-        File.WriteAllLines(values, {"3 ", "1"})
+        File.WriteAllLines(values, {"3 ", "", "2,x", "1"})
         Using main = Browse("t_file")
             main.RdoSelectValueFile.Checked = True
             Using modal As New Modal(Modal.FileName(values))
                 main.btnSelectValueFIle.PerformClick()
             End Using
             Assert.Equal(values, main.txtSelectValueFile.Text)
-            Assert.Equal({"NAME", "cid", "ann"}, Submit(main, {0}, "", {1}))
+            Assert.Equal({"NAME", "cid", "bob", "ann"}, Submit(main, {0}, "", {1}))
         End Using
     End Sub
 
