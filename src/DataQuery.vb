@@ -454,10 +454,10 @@ Public Class DataQuery
                         ' values line up.
                         SteWrite.WriteLine(Optfileds(chkOutputFiled))
                         For i As Integer = 0 To txtInputValue.Lines.Count - 1
+                            Dim strAarry As String() = txtInputValue.Lines(i).Split(",")
                             ' Blank or whitespace-only lines, and lines with fewer values than
                             ' keys, are skipped.
-                            If txtInputValue.Lines(i).ToString.Trim <> Nothing AndAlso txtInputValue.Lines(i).Split(",").Length >= mySQL2.Length Then
-                                Dim strAarry As String() = txtInputValue.Lines(i).Split(",")
+                            If txtInputValue.Lines(i).ToString.Trim <> Nothing AndAlso strAarry.Length >= mySQL2.Length Then
                                 ' The bound comes from the first line, which btnsubmit checked
                                 ' holds one value per key; extra values on a later line are left out.
                                 For j As Integer = 0 To (txtInputValue.Lines(0).ToString.Split(",").Length - 1)
@@ -569,8 +569,8 @@ Public Class DataQuery
                 Using SteWrite As New IO.StreamWriter(path)
                     SteWrite.WriteLine(Optfileds(chkOutputFiled))
                     For i As Integer = 0 To txtInputValue.Lines.Count - 1
-                        If txtInputValue.Lines(i).ToString.Trim <> Nothing AndAlso txtInputValue.Lines(i).Split(",").Length >= chkQueryFIiled.CheckedItems.Count Then
-                            Dim strAarry As String() = txtInputValue.Lines(i).Split(",")
+                        Dim strAarry As String() = txtInputValue.Lines(i).Split(",")
+                        If txtInputValue.Lines(i).ToString.Trim <> Nothing AndAlso strAarry.Length >= chkQueryFIiled.CheckedItems.Count Then
                             mySQL = "Select " & Optfileds(chkOutputFiled) & " From " & cboDB.SelectedItem.ToString.Trim & "." & Trim(cboTable.SelectedItem) & " where "
                             For j As Integer = 0 To chkQueryFIiled.CheckedItems.Count - 1
                                 arrC = chkQueryFIiled.CheckedItems(j).ToString.Split("()")
