@@ -35,16 +35,16 @@ Partial Class DataQuery
         Me.lblStatus = New System.Windows.Forms.Label()
         Me.btnsubmit = New System.Windows.Forms.Button()
         Me.btnSelectAll = New System.Windows.Forms.Button()
-        Me.chkOutputFiled = New System.Windows.Forms.CheckedListBox()
+        Me.chkOutputField = New System.Windows.Forms.CheckedListBox()
         Me.Label3 = New System.Windows.Forms.Label()
         Me.pnlInputQuery = New System.Windows.Forms.Panel()
         Me.txtother = New System.Windows.Forms.TextBox()
         Me.Label2 = New System.Windows.Forms.Label()
-        Me.chkQueryFIiled = New System.Windows.Forms.CheckedListBox()
+        Me.chkQueryField = New System.Windows.Forms.CheckedListBox()
         Me.RdoSelectValueFile = New System.Windows.Forms.RadioButton()
         Me.Label1 = New System.Windows.Forms.Label()
         Me.RdoinputValue = New System.Windows.Forms.RadioButton()
-        Me.btnSelectValueFIle = New System.Windows.Forms.Button()
+        Me.btnSelectValueFile = New System.Windows.Forms.Button()
         Me.txtSelectValueFile = New System.Windows.Forms.TextBox()
         Me.txtInputValue = New System.Windows.Forms.TextBox()
         Me.pnlTop = New System.Windows.Forms.Panel()
@@ -167,7 +167,7 @@ Partial Class DataQuery
         Me.pnlOutput.Controls.Add(Me.lblStatus)
         Me.pnlOutput.Controls.Add(Me.btnsubmit)
         Me.pnlOutput.Controls.Add(Me.btnSelectAll)
-        Me.pnlOutput.Controls.Add(Me.chkOutputFiled)
+        Me.pnlOutput.Controls.Add(Me.chkOutputField)
         Me.pnlOutput.Controls.Add(Me.Label3)
         Me.pnlOutput.Dock = System.Windows.Forms.DockStyle.Bottom
         Me.pnlOutput.Font = New System.Drawing.Font("微软雅黑", 10.5!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
@@ -210,18 +210,18 @@ Partial Class DataQuery
         Me.btnSelectAll.Text = "全选"
         Me.btnSelectAll.UseVisualStyleBackColor = True
         '
-        'chkOutputFiled
+        'chkOutputField
         '
-        Me.chkOutputFiled.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+        Me.chkOutputField.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.chkOutputFiled.CheckOnClick = True
-        Me.chkOutputFiled.Font = New System.Drawing.Font("微软雅黑", 9.75!)
-        Me.chkOutputFiled.FormattingEnabled = True
-        Me.chkOutputFiled.HorizontalScrollbar = True
-        Me.chkOutputFiled.Location = New System.Drawing.Point(128, 31)
-        Me.chkOutputFiled.Name = "chkOutputFiled"
-        Me.chkOutputFiled.Size = New System.Drawing.Size(200, 164)
-        Me.chkOutputFiled.TabIndex = 1
+        Me.chkOutputField.CheckOnClick = True
+        Me.chkOutputField.Font = New System.Drawing.Font("微软雅黑", 9.75!)
+        Me.chkOutputField.FormattingEnabled = True
+        Me.chkOutputField.HorizontalScrollbar = True
+        Me.chkOutputField.Location = New System.Drawing.Point(128, 31)
+        Me.chkOutputField.Name = "chkOutputField"
+        Me.chkOutputField.Size = New System.Drawing.Size(200, 164)
+        Me.chkOutputField.TabIndex = 1
         '
         'Label3
         '
@@ -242,11 +242,11 @@ Partial Class DataQuery
         Me.pnlInputQuery.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
         Me.pnlInputQuery.Controls.Add(Me.txtother)
         Me.pnlInputQuery.Controls.Add(Me.Label2)
-        Me.pnlInputQuery.Controls.Add(Me.chkQueryFIiled)
+        Me.pnlInputQuery.Controls.Add(Me.chkQueryField)
         Me.pnlInputQuery.Controls.Add(Me.RdoSelectValueFile)
         Me.pnlInputQuery.Controls.Add(Me.Label1)
         Me.pnlInputQuery.Controls.Add(Me.RdoinputValue)
-        Me.pnlInputQuery.Controls.Add(Me.btnSelectValueFIle)
+        Me.pnlInputQuery.Controls.Add(Me.btnSelectValueFile)
         Me.pnlInputQuery.Controls.Add(Me.txtSelectValueFile)
         Me.pnlInputQuery.Controls.Add(Me.txtInputValue)
         Me.pnlInputQuery.Location = New System.Drawing.Point(3, 39)
@@ -273,18 +273,18 @@ Partial Class DataQuery
         Me.Label2.TabIndex = 11
         Me.Label2.Text = "其他条件 如:enddate>'20110915193500'"
         '
-        'chkQueryFIiled
+        'chkQueryField
         '
-        Me.chkQueryFIiled.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+        Me.chkQueryField.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
-        Me.chkQueryFIiled.CheckOnClick = True
-        Me.chkQueryFIiled.Font = New System.Drawing.Font("微软雅黑", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
-        Me.chkQueryFIiled.FormattingEnabled = True
-        Me.chkQueryFIiled.HorizontalScrollbar = True
-        Me.chkQueryFIiled.Location = New System.Drawing.Point(5, 30)
-        Me.chkQueryFIiled.Name = "chkQueryFIiled"
-        Me.chkQueryFIiled.Size = New System.Drawing.Size(190, 204)
-        Me.chkQueryFIiled.TabIndex = 8
+        Me.chkQueryField.CheckOnClick = True
+        Me.chkQueryField.Font = New System.Drawing.Font("微软雅黑", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
+        Me.chkQueryField.FormattingEnabled = True
+        Me.chkQueryField.HorizontalScrollbar = True
+        Me.chkQueryField.Location = New System.Drawing.Point(5, 30)
+        Me.chkQueryField.Name = "chkQueryField"
+        Me.chkQueryField.Size = New System.Drawing.Size(190, 204)
+        Me.chkQueryField.TabIndex = 8
         '
         'RdoSelectValueFile
         '
@@ -322,17 +322,17 @@ Partial Class DataQuery
         Me.RdoinputValue.Text = "输入值 如果是多列请用半角的逗号',' 隔开"
         Me.RdoinputValue.UseVisualStyleBackColor = True
         '
-        'btnSelectValueFIle
+        'btnSelectValueFile
         '
-        Me.btnSelectValueFIle.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.btnSelectValueFIle.Enabled = False
-        Me.btnSelectValueFIle.Font = New System.Drawing.Font("微软雅黑", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
-        Me.btnSelectValueFIle.Location = New System.Drawing.Point(347, 243)
-        Me.btnSelectValueFIle.Name = "btnSelectValueFIle"
-        Me.btnSelectValueFIle.Size = New System.Drawing.Size(85, 25)
-        Me.btnSelectValueFIle.TabIndex = 6
-        Me.btnSelectValueFIle.Text = "选择文件"
-        Me.btnSelectValueFIle.UseVisualStyleBackColor = True
+        Me.btnSelectValueFile.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.btnSelectValueFile.Enabled = False
+        Me.btnSelectValueFile.Font = New System.Drawing.Font("微软雅黑", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
+        Me.btnSelectValueFile.Location = New System.Drawing.Point(347, 243)
+        Me.btnSelectValueFile.Name = "btnSelectValueFile"
+        Me.btnSelectValueFile.Size = New System.Drawing.Size(85, 25)
+        Me.btnSelectValueFile.TabIndex = 6
+        Me.btnSelectValueFile.Text = "选择文件"
+        Me.btnSelectValueFile.UseVisualStyleBackColor = True
         '
         'txtSelectValueFile
         '
@@ -548,17 +548,17 @@ Partial Class DataQuery
     Friend WithEvents cboTable As System.Windows.Forms.ComboBox
     Friend WithEvents cboDB As System.Windows.Forms.ComboBox
     Friend WithEvents cboName As System.Windows.Forms.ComboBox
-    Friend WithEvents btnSelectValueFIle As System.Windows.Forms.Button
+    Friend WithEvents btnSelectValueFile As System.Windows.Forms.Button
     Friend WithEvents txtSelectValueFile As System.Windows.Forms.TextBox
     Friend WithEvents RdoSelectValueFile As System.Windows.Forms.RadioButton
     Friend WithEvents RdoinputValue As System.Windows.Forms.RadioButton
     Friend WithEvents txtInputValue As System.Windows.Forms.TextBox
-    Friend WithEvents chkQueryFIiled As System.Windows.Forms.CheckedListBox
+    Friend WithEvents chkQueryField As System.Windows.Forms.CheckedListBox
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents pnlTop As System.Windows.Forms.Panel
     Friend WithEvents pnlInputQuery As System.Windows.Forms.Panel
     Friend WithEvents pnlOutput As System.Windows.Forms.Panel
-    Friend WithEvents chkOutputFiled As System.Windows.Forms.CheckedListBox
+    Friend WithEvents chkOutputField As System.Windows.Forms.CheckedListBox
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents btnSelectAll As System.Windows.Forms.Button
     Friend WithEvents btnsubmit As System.Windows.Forms.Button

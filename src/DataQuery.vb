@@ -75,13 +75,13 @@ Public Class DataQuery
     Private Sub btnSelectAll_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSelectAll.Click
         ' The button text doubles as the toggle state. Reloading the lists resets it to "全选".
         If btnSelectAll.Text = "全选" Then
-            For i As Integer = 0 To chkOutputFiled.Items.Count - 1
-                chkOutputFiled.SetItemChecked(i, True)
+            For i As Integer = 0 To chkOutputField.Items.Count - 1
+                chkOutputField.SetItemChecked(i, True)
             Next
             btnSelectAll.Text = "取消"
         Else
-            For i As Integer = 0 To chkOutputFiled.Items.Count - 1
-                chkOutputFiled.SetItemChecked(i, False)
+            For i As Integer = 0 To chkOutputField.Items.Count - 1
+                chkOutputField.SetItemChecked(i, False)
             Next
             btnSelectAll.Text = "全选"
         End If
@@ -125,8 +125,8 @@ Public Class DataQuery
             ToolStripStatus.Text = "Ready"
             cboDB.Items.Clear()
             cboTable.Items.Clear()
-            chkOutputFiled.Items.Clear()
-            chkQueryFIiled.Items.Clear()
+            chkOutputField.Items.Clear()
+            chkQueryField.Items.Clear()
             DataGridView1.DataSource = Nothing
             lblDataViewFileCount.Text = Nothing
         Else
@@ -141,8 +141,8 @@ Public Class DataQuery
             drData = Nothing
             DataGridView1.DataSource = Nothing
             lblDataViewFileCount.Text = Nothing
-            chkOutputFiled.Items.Clear()
-            chkQueryFIiled.Items.Clear()
+            chkOutputField.Items.Clear()
+            chkQueryField.Items.Clear()
             btnSelectAll.Text = "全选"
             cboDB.Items.Clear()
             cboTable.Items.Clear()
@@ -171,8 +171,8 @@ Public Class DataQuery
 
     Private Sub cboDB_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboDB.SelectedIndexChanged
         cboTable.Items.Clear()
-        chkOutputFiled.Items.Clear()
-        chkQueryFIiled.Items.Clear()
+        chkOutputField.Items.Clear()
+        chkQueryField.Items.Clear()
         btnSelectAll.Text = "全选"
         DataGridView1.DataSource = Nothing
         lblDataViewFileCount.Text = Nothing
@@ -198,8 +198,8 @@ Public Class DataQuery
     End Sub
 
     Private Sub cboTable_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboTable.SelectedIndexChanged
-        chkOutputFiled.Items.Clear()
-        chkQueryFIiled.Items.Clear()
+        chkOutputField.Items.Clear()
+        chkQueryField.Items.Clear()
         btnSelectAll.Text = "全选"
         DataGridView1.DataSource = Nothing
         lblDataViewFileCount.Text = Nothing
@@ -215,8 +215,8 @@ Public Class DataQuery
                     For i As Integer = 0 To dt.Rows.Count - 1
                         ' The query list shows the type beside the name, and GetResults parses it
                         ' back out. The output list holds bare names.
-                        chkQueryFIiled.Items.Add(dt.Rows(i).Item("COLNAME") & " (" & dt.Rows(i).Item("typename") & ")")
-                        chkOutputFiled.Items.Add(dt.Rows(i).Item("COLNAME"))
+                        chkQueryField.Items.Add(dt.Rows(i).Item("COLNAME") & " (" & dt.Rows(i).Item("typename") & ")")
+                        chkOutputField.Items.Add(dt.Rows(i).Item("COLNAME"))
 
                     Next
                     dt.Dispose() : dt = Nothing
@@ -243,7 +243,7 @@ Public Class DataQuery
         Try
             Using objData As New DAClass(UserID, PassWord, PortNo, DataBase, HostName)
                 ' Fetches at most 100 rows. Schema names are trimmed before use.
-                mySQL = "Select " & Optfileds(chkOutputFiled) & " From " & Trim(cboDB.SelectedItem) & "." & cboTable.SelectedItem & " FETCH FIRST 100 ROWS ONLY"
+                mySQL = "Select " & Optfileds(chkOutputField) & " From " & Trim(cboDB.SelectedItem) & "." & cboTable.SelectedItem & " FETCH FIRST 100 ROWS ONLY"
                 dt = New DataTable()
                 dt = objData.SqlQueryDBtable(mySQL)
                 DataGridView1.DataSource = dt
@@ -338,16 +338,16 @@ Public Class DataQuery
         End With
         If RdoinputValue.Checked Then
             ' Count = Nothing means Count = 0.
-            If chkQueryFIiled.CheckedItems.Count = Nothing Then
+            If chkQueryField.CheckedItems.Count = Nothing Then
                 MsgBox("请选择查询关键字")
                 Return
             ElseIf txtInputValue.Text = Nothing Then
                 MsgBox("请输入查询值")
                 Return
-            ElseIf chkQueryFIiled.CheckedItems.Count <> txtInputValue.Lines(0).Split(",").Length Then
+            ElseIf chkQueryField.CheckedItems.Count <> txtInputValue.Lines(0).Split(",").Length Then
                 MsgBox("查询关键字段数和查询值不符")
                 Return
-            ElseIf chkOutputFiled.CheckedItems.Count = Nothing Then
+            ElseIf chkOutputField.CheckedItems.Count = Nothing Then
                 MsgBox("请选择输出字段")
                 Return
             End If
@@ -383,13 +383,13 @@ Public Class DataQuery
                     tt = Readfile.ReadLine
                 End Using
                 If tt IsNot Nothing Then
-                    If chkQueryFIiled.CheckedItems.Count = Nothing Then
+                    If chkQueryField.CheckedItems.Count = Nothing Then
                         MsgBox("请选择查询关键字")
                         Return
-                    ElseIf chkOutputFiled.CheckedItems.Count = Nothing Then
+                    ElseIf chkOutputField.CheckedItems.Count = Nothing Then
                         MsgBox("请选择输出字段")
                         Return
-                    ElseIf chkQueryFIiled.CheckedItems.Count <> tt.Split(",").Length Then
+                    ElseIf chkQueryField.CheckedItems.Count <> tt.Split(",").Length Then
                         MsgBox("查询关键字段数和查询值不符")
                         Return
                     End If
@@ -421,12 +421,12 @@ Public Class DataQuery
         Dim mySQL2 As String()
 
         If RdoinputValue.Checked = True Then
-            mySQL = "Select " & Optfileds(chkOutputFiled) & " From " & cboDB.SelectedItem.ToString.Trim & "." & Trim(cboTable.SelectedItem) & " where "
+            mySQL = "Select " & Optfileds(chkOutputField) & " From " & cboDB.SelectedItem.ToString.Trim & "." & Trim(cboTable.SelectedItem) & " where "
             OutPut = Nothing
-            For i As Integer = 0 To chkQueryFIiled.CheckedItems.Count - 1
+            For i As Integer = 0 To chkQueryField.CheckedItems.Count - 1
                 ' Each query item reads "COLNAME (typename)", so the piece before the parenthesis
                 ' is the column name with a trailing space, which Trim drops for the SQL.
-                arrC = chkQueryFIiled.CheckedItems(i).ToString.Split("()")
+                arrC = chkQueryField.CheckedItems(i).ToString.Split("()")
                 mySQL &= arrC(0).ToString.Trim & "=? and "
                 ' This name keeps the trailing space. It becomes the parameter name, so
                 ' AddParameter and the Parameters(...) lookup must use the same untrimmed text.
@@ -452,7 +452,7 @@ Public Class DataQuery
                     Using SteWrite As New IO.StreamWriter(path)
                         ' The header is the same column list used in the SELECT, so header and
                         ' values line up.
-                        SteWrite.WriteLine(Optfileds(chkOutputFiled))
+                        SteWrite.WriteLine(Optfileds(chkOutputField))
                         For i As Integer = 0 To txtInputValue.Lines.Count - 1
                             Dim strAarry As String() = txtInputValue.Lines(i).Split(",")
                             ' Blank or whitespace-only lines, and lines with fewer values than
@@ -490,11 +490,11 @@ Public Class DataQuery
             Me.Cursor = Cursors.Default
         End If
         If RdoSelectValueFile.Checked Then
-            mySQL = "Select " & Optfileds(chkOutputFiled) & " From " & cboDB.SelectedItem.ToString.Trim & "." & Trim(cboTable.SelectedItem) & " where "
+            mySQL = "Select " & Optfileds(chkOutputField) & " From " & cboDB.SelectedItem.ToString.Trim & "." & Trim(cboTable.SelectedItem) & " where "
             Dim str As String()
             OutPut = Nothing
-            For i As Integer = 0 To chkQueryFIiled.CheckedItems.Count - 1
-                arrC = chkQueryFIiled.CheckedItems(i).ToString.Split("()")
+            For i As Integer = 0 To chkQueryField.CheckedItems.Count - 1
+                arrC = chkQueryField.CheckedItems(i).ToString.Split("()")
                 mySQL &= arrC(0).ToString.Trim & "=? and "
                 OutPut &= arrC(0).ToString & ","
             Next i
@@ -512,7 +512,7 @@ Public Class DataQuery
                             .AddParameter(mySQL2(op), Nothing)
                         Next
                         Using SteWrite As New IO.StreamWriter(path)
-                            SteWrite.WriteLine(Optfileds(chkOutputFiled))
+                            SteWrite.WriteLine(Optfileds(chkOutputField))
                             Using Readfile As New IO.StreamReader(txtSelectValueFile.Text.Trim)
                                 ' Only the first line is trimmed here. The caller has already
                                 ' checked that the first line exists.
@@ -567,13 +567,13 @@ Public Class DataQuery
             Using objData As New DAClass(UserID, PassWord, PortNo, DataBase, HostName)
                 objData.OpenConnection()
                 Using SteWrite As New IO.StreamWriter(path)
-                    SteWrite.WriteLine(Optfileds(chkOutputFiled))
+                    SteWrite.WriteLine(Optfileds(chkOutputField))
                     For i As Integer = 0 To txtInputValue.Lines.Count - 1
                         Dim strAarry As String() = txtInputValue.Lines(i).Split(",")
-                        If txtInputValue.Lines(i).ToString.Trim <> Nothing AndAlso strAarry.Length >= chkQueryFIiled.CheckedItems.Count Then
-                            mySQL = "Select " & Optfileds(chkOutputFiled) & " From " & cboDB.SelectedItem.ToString.Trim & "." & Trim(cboTable.SelectedItem) & " where "
-                            For j As Integer = 0 To chkQueryFIiled.CheckedItems.Count - 1
-                                arrC = chkQueryFIiled.CheckedItems(j).ToString.Split("()")
+                        If txtInputValue.Lines(i).ToString.Trim <> Nothing AndAlso strAarry.Length >= chkQueryField.CheckedItems.Count Then
+                            mySQL = "Select " & Optfileds(chkOutputField) & " From " & cboDB.SelectedItem.ToString.Trim & "." & Trim(cboTable.SelectedItem) & " where "
+                            For j As Integer = 0 To chkQueryField.CheckedItems.Count - 1
+                                arrC = chkQueryField.CheckedItems(j).ToString.Split("()")
                                 mySQL &= arrC(0).ToString.Trim & "=? and "
 
                             Next j
@@ -584,8 +584,8 @@ Public Class DataQuery
                             ' The command is rebuilt for every non-blank line, with parameters
                             ' added and filled at once, then dropped on the line further down.
                             objData.InitializeCommand()
-                            For j As Integer = 0 To chkQueryFIiled.CheckedItems.Count - 1
-                                arrC = chkQueryFIiled.CheckedItems(j).ToString.Split("()")
+                            For j As Integer = 0 To chkQueryField.CheckedItems.Count - 1
+                                arrC = chkQueryField.CheckedItems(j).ToString.Split("()")
                                 objData.AddParameter(arrC(0).ToString, Nothing)
                                 ' Values are taken by key position; a line with fewer values
                                 ' than checked keys was skipped above.
@@ -616,21 +616,21 @@ Public Class DataQuery
         End Try
     End Sub
 
-    Private Sub chkOutputFiled_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkOutputFiled.SelectedIndexChanged
+    Private Sub chkOutputField_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkOutputField.SelectedIndexChanged
         ' The keyword From is found in any case, but not inside a name such as FROM_DATE.
         Dim keyword As RegularExpressions.Match = RegularExpressions.Regex.Match(txtInputSql.Text, "\bFrom\b", RegularExpressions.RegexOptions.IgnoreCase)
         ' With empty SQL text, or text without From, a template ending in "Where " is built from
         ' the current schema and table.
         If txtInputSql.Text.Trim = Nothing OrElse Not keyword.Success Then
-            txtInputSql.Text = "Select " & Optfileds(chkOutputFiled) & " From " & cboDB.SelectedItem.ToString.Trim & "." & cboTable.SelectedItem.ToString.Trim & " Where "
+            txtInputSql.Text = "Select " & Optfileds(chkOutputField) & " From " & cboDB.SelectedItem.ToString.Trim & "." & cboTable.SelectedItem.ToString.Trim & " Where "
         Else
             ' The select list is replaced and the rest of the text, from the keyword on, is kept.
             Dim subsql As String = txtInputSql.Text.Substring(keyword.Index)
-            txtInputSql.Text = "Select " & Optfileds(chkOutputFiled) & " " & subsql
+            txtInputSql.Text = "Select " & Optfileds(chkOutputField) & " " & subsql
         End If
     End Sub
 
-    Private Sub btnSelectValueFIle_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelectValueFIle.Click
+    Private Sub btnSelectValueFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelectValueFile.Click
         Dim OpenDialog As New OpenFileDialog
         With OpenDialog
             .Filter = "Txt File|*.txt"
@@ -647,14 +647,14 @@ Public Class DataQuery
     ''' </summary>
     Private Sub RdoSelectValueFile_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RdoSelectValueFile.CheckedChanged
         If RdoSelectValueFile.Checked = True Then
-            btnSelectValueFIle.Enabled = True
+            btnSelectValueFile.Enabled = True
             txtother.Enabled = False
         End If
     End Sub
 
     Private Sub RdoinputValue_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RdoinputValue.CheckedChanged
         If RdoinputValue.Checked = True Then
-            btnSelectValueFIle.Enabled = False
+            btnSelectValueFile.Enabled = False
             txtother.Enabled = True
         End If
     End Sub

@@ -15,8 +15,8 @@ Public Class DatabaseTests
             Assert.Contains("T_BROWSE", Items(main.cboDB.Items))
             Assert.DoesNotContain("SYSCAT", Items(main.cboDB.Items))
             Assert.Equal({"Select Table", "PERSON"}, Items(main.cboTable.Items))
-            Assert.Equal({"ID (INT)", "NAME (VARCHAR)", "SCORE (DOUBLE)"}, Items(main.chkQueryFIiled.Items))
-            Assert.Equal({"ID", "NAME", "SCORE"}, Items(main.chkOutputFiled.Items))
+            Assert.Equal({"ID (INT)", "NAME (VARCHAR)", "SCORE (DOUBLE)"}, Items(main.chkQueryField.Items))
+            Assert.Equal({"ID", "NAME", "SCORE"}, Items(main.chkOutputField.Items))
         End Using
     End Sub
 
@@ -27,7 +27,7 @@ Public Class DatabaseTests
         Run("create table ""t_o'x"".person (id integer)")
         Using main = Browse("t_o'x")
             Assert.Equal({"Select Table", "PERSON"}, Items(main.cboTable.Items))
-            Assert.Equal({"ID"}, Items(main.chkOutputFiled.Items))
+            Assert.Equal({"ID"}, Items(main.chkOutputField.Items))
         End Using
     End Sub
 
@@ -50,23 +50,23 @@ Public Class DatabaseTests
         People("t_pick", "ann")
         Using main = Browse("t_pick")
             main.btnSelectAll.PerformClick()
-            Assert.Equal(3, main.chkOutputFiled.CheckedItems.Count)
+            Assert.Equal(3, main.chkOutputField.CheckedItems.Count)
             Assert.Equal("取消", main.btnSelectAll.Text)
             main.btnSelectAll.PerformClick()
-            Assert.Empty(main.chkOutputFiled.CheckedItems)
-            main.chkOutputFiled.SetItemChecked(0, True)
-            main.chkOutputFiled.SetItemChecked(2, True)
-            main.chkOutputFiled.SelectedIndex = 2
+            Assert.Empty(main.chkOutputField.CheckedItems)
+            main.chkOutputField.SetItemChecked(0, True)
+            main.chkOutputField.SetItemChecked(2, True)
+            main.chkOutputField.SelectedIndex = 2
             Assert.Equal("Select ID,SCORE From T_PICK.PERSON Where ", main.txtInputSql.Text)
             main.txtInputSql.Text &= "ID=1"
-            main.chkOutputFiled.SetItemChecked(0, False)
-            main.chkOutputFiled.SelectedIndex = 0
+            main.chkOutputField.SetItemChecked(0, False)
+            main.chkOutputField.SelectedIndex = 0
             Assert.Equal("Select SCORE From T_PICK.PERSON Where ID=1", main.txtInputSql.Text)
             main.txtInputSql.Text = "select * from t_pick.person"
-            main.chkOutputFiled.SelectedIndex = 1
+            main.chkOutputField.SelectedIndex = 1
             Assert.Equal("Select SCORE from t_pick.person", main.txtInputSql.Text)
             main.txtInputSql.Text = "select"
-            main.chkOutputFiled.SelectedIndex = 2
+            main.chkOutputField.SelectedIndex = 2
             Assert.Equal("Select SCORE From T_PICK.PERSON Where ", main.txtInputSql.Text)
         End Using
     End Sub
@@ -112,10 +112,10 @@ Public Class DatabaseTests
     Private Shared Function Submit(ByVal main As DataQuery, ByVal keys As Integer(), ByVal values As String, ByVal outputs As Integer()) As String()
         Dim target = Path.Combine(Path.GetTempPath(), Guid.NewGuid.ToString("N") & ".txt")
         For Each k In keys
-            main.chkQueryFIiled.SetItemChecked(k, True)
+            main.chkQueryField.SetItemChecked(k, True)
         Next
         For Each o In outputs
-            main.chkOutputFiled.SetItemChecked(o, True)
+            main.chkOutputField.SetItemChecked(o, True)
         Next
         main.txtInputValue.Text = values
         Using modal As New Modal(Modal.FileName(target))
@@ -163,12 +163,12 @@ Public Class DatabaseTests
                        End Function
             Assert.Equal("请选择查询关键字", said(Sub() main.txtInputValue.Text = "1"))
             Assert.Equal("请输入查询值", said(Sub()
-                                            main.chkQueryFIiled.SetItemChecked(0, True)
+                                            main.chkQueryField.SetItemChecked(0, True)
                                             main.txtInputValue.Text = ""
                                         End Sub))
             Assert.Equal("查询关键字段数和查询值不符", said(Sub() main.txtInputValue.Text = "1,ann"))
             Assert.Equal("请选择输出字段", said(Sub() main.txtInputValue.Text = "1"))
-            main.chkOutputFiled.SetItemChecked(0, True)
+            main.chkOutputField.SetItemChecked(0, True)
             main.txtInputValue.Text = "x"
             Using modal As New Modal(Modal.FileName(Path.Combine(NewFolder(), "out.txt")))
                 main.btnsubmit.PerformClick()
@@ -187,7 +187,7 @@ Public Class DatabaseTests
         Using main = Browse("t_file")
             main.RdoSelectValueFile.Checked = True
             Using modal As New Modal(Modal.FileName(values))
-                main.btnSelectValueFIle.PerformClick()
+                main.btnSelectValueFile.PerformClick()
             End Using
             Assert.Equal(values, main.txtSelectValueFile.Text)
             Assert.Equal({"NAME", "cid", "bob", "ann"}, Submit(main, {0}, "", {1}))
