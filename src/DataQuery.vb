@@ -210,7 +210,7 @@ Public Class DataQuery
             Try
                 Using objData As New DAClass(UserID, PassWord, PortNo, DataBase, HostName)
                     dt = New DataTable()
-                    dt = objData.GetFileds(cboTable.SelectedItem, cboDB.SelectedItem)
+                    dt = objData.GetFields(cboTable.SelectedItem, cboDB.SelectedItem)
 
                     For i As Integer = 0 To dt.Rows.Count - 1
                         ' The query list shows the type beside the name, and GetResults parses it
@@ -243,7 +243,7 @@ Public Class DataQuery
         Try
             Using objData As New DAClass(UserID, PassWord, PortNo, DataBase, HostName)
                 ' Fetches at most 100 rows. Schema names are trimmed before use.
-                mySQL = "Select " & Optfileds(chkOutputField) & " From " & Trim(cboDB.SelectedItem) & "." & cboTable.SelectedItem & " FETCH FIRST 100 ROWS ONLY"
+                mySQL = "Select " & Optfields(chkOutputField) & " From " & Trim(cboDB.SelectedItem) & "." & cboTable.SelectedItem & " FETCH FIRST 100 ROWS ONLY"
                 dt = New DataTable()
                 dt = objData.SqlQueryDBtable(mySQL)
                 DataGridView1.DataSource = dt
@@ -313,7 +313,7 @@ Public Class DataQuery
     ''' <summary>
     ''' Joins the checked items with commas in list order. Example: A and C checked gives "A,C".
     ''' </summary>
-    Private Function Optfileds(ByVal chk As CheckedListBox) As String
+    Private Function Optfields(ByVal chk As CheckedListBox) As String
         Dim result As String = Nothing
         ' Nothing for an Integer is 0, so this tests for any checked item. If none is checked, the
         ' result is "*".
@@ -421,7 +421,7 @@ Public Class DataQuery
         Dim mySQL2 As String()
 
         If RdoinputValue.Checked = True Then
-            mySQL = "Select " & Optfileds(chkOutputField) & " From " & cboDB.SelectedItem.ToString.Trim & "." & Trim(cboTable.SelectedItem) & " where "
+            mySQL = "Select " & Optfields(chkOutputField) & " From " & cboDB.SelectedItem.ToString.Trim & "." & Trim(cboTable.SelectedItem) & " where "
             OutPut = Nothing
             For i As Integer = 0 To chkQueryField.CheckedItems.Count - 1
                 ' Each query item reads "COLNAME (typename)", so the piece before the parenthesis
@@ -452,16 +452,16 @@ Public Class DataQuery
                     Using SteWrite As New IO.StreamWriter(path)
                         ' The header is the same column list used in the SELECT, so header and
                         ' values line up.
-                        SteWrite.WriteLine(Optfileds(chkOutputField))
+                        SteWrite.WriteLine(Optfields(chkOutputField))
                         For i As Integer = 0 To txtInputValue.Lines.Count - 1
-                            Dim strAarry As String() = txtInputValue.Lines(i).Split(",")
+                            Dim strArray As String() = txtInputValue.Lines(i).Split(",")
                             ' Blank or whitespace-only lines, and lines with fewer values than
                             ' keys, are skipped.
-                            If txtInputValue.Lines(i).ToString.Trim <> Nothing AndAlso strAarry.Length >= mySQL2.Length Then
+                            If txtInputValue.Lines(i).ToString.Trim <> Nothing AndAlso strArray.Length >= mySQL2.Length Then
                                 ' The bound comes from the first line, which btnsubmit checked
                                 ' holds one value per key; extra values on a later line are left out.
                                 For j As Integer = 0 To (txtInputValue.Lines(0).ToString.Split(",").Length - 1)
-                                    objData.Command.Parameters(mySQL2(j)).Value = strAarry(j).ToString.Trim
+                                    objData.Command.Parameters(mySQL2(j)).Value = strArray(j).ToString.Trim
                                 Next j
                                 ' OLE DB binds "?" by position. Parameters are added in
                                 ' checked-key order, the same order as the placeholders, so each
@@ -490,7 +490,7 @@ Public Class DataQuery
             Me.Cursor = Cursors.Default
         End If
         If RdoSelectValueFile.Checked Then
-            mySQL = "Select " & Optfileds(chkOutputField) & " From " & cboDB.SelectedItem.ToString.Trim & "." & Trim(cboTable.SelectedItem) & " where "
+            mySQL = "Select " & Optfields(chkOutputField) & " From " & cboDB.SelectedItem.ToString.Trim & "." & Trim(cboTable.SelectedItem) & " where "
             Dim str As String()
             OutPut = Nothing
             For i As Integer = 0 To chkQueryField.CheckedItems.Count - 1
@@ -512,7 +512,7 @@ Public Class DataQuery
                             .AddParameter(mySQL2(op), Nothing)
                         Next
                         Using SteWrite As New IO.StreamWriter(path)
-                            SteWrite.WriteLine(Optfileds(chkOutputField))
+                            SteWrite.WriteLine(Optfields(chkOutputField))
                             Using Readfile As New IO.StreamReader(txtSelectValueFile.Text.Trim)
                                 ' Only the first line is trimmed here. The caller has already
                                 ' checked that the first line exists.
@@ -567,11 +567,11 @@ Public Class DataQuery
             Using objData As New DAClass(UserID, PassWord, PortNo, DataBase, HostName)
                 objData.OpenConnection()
                 Using SteWrite As New IO.StreamWriter(path)
-                    SteWrite.WriteLine(Optfileds(chkOutputField))
+                    SteWrite.WriteLine(Optfields(chkOutputField))
                     For i As Integer = 0 To txtInputValue.Lines.Count - 1
-                        Dim strAarry As String() = txtInputValue.Lines(i).Split(",")
-                        If txtInputValue.Lines(i).ToString.Trim <> Nothing AndAlso strAarry.Length >= chkQueryField.CheckedItems.Count Then
-                            mySQL = "Select " & Optfileds(chkOutputField) & " From " & cboDB.SelectedItem.ToString.Trim & "." & Trim(cboTable.SelectedItem) & " where "
+                        Dim strArray As String() = txtInputValue.Lines(i).Split(",")
+                        If txtInputValue.Lines(i).ToString.Trim <> Nothing AndAlso strArray.Length >= chkQueryField.CheckedItems.Count Then
+                            mySQL = "Select " & Optfields(chkOutputField) & " From " & cboDB.SelectedItem.ToString.Trim & "." & Trim(cboTable.SelectedItem) & " where "
                             For j As Integer = 0 To chkQueryField.CheckedItems.Count - 1
                                 arrC = chkQueryField.CheckedItems(j).ToString.Split("()")
                                 mySQL &= arrC(0).ToString.Trim & "=? and "
@@ -589,7 +589,7 @@ Public Class DataQuery
                                 objData.AddParameter(arrC(0).ToString, Nothing)
                                 ' Values are taken by key position; a line with fewer values
                                 ' than checked keys was skipped above.
-                                objData.Command.Parameters(arrC(0).ToString).Value = strAarry(j).Trim
+                                objData.Command.Parameters(arrC(0).ToString).Value = strArray(j).Trim
                             Next j
                             MydbReader = objData.Command.ExecuteReader
                             While MydbReader.HasRows AndAlso MydbReader.Read()
@@ -622,11 +622,11 @@ Public Class DataQuery
         ' With empty SQL text, or text without From, a template ending in "Where " is built from
         ' the current schema and table.
         If txtInputSql.Text.Trim = Nothing OrElse Not keyword.Success Then
-            txtInputSql.Text = "Select " & Optfileds(chkOutputField) & " From " & cboDB.SelectedItem.ToString.Trim & "." & cboTable.SelectedItem.ToString.Trim & " Where "
+            txtInputSql.Text = "Select " & Optfields(chkOutputField) & " From " & cboDB.SelectedItem.ToString.Trim & "." & cboTable.SelectedItem.ToString.Trim & " Where "
         Else
             ' The select list is replaced and the rest of the text, from the keyword on, is kept.
             Dim subsql As String = txtInputSql.Text.Substring(keyword.Index)
-            txtInputSql.Text = "Select " & Optfileds(chkOutputField) & " " & subsql
+            txtInputSql.Text = "Select " & Optfields(chkOutputField) & " " & subsql
         End If
     End Sub
 

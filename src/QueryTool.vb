@@ -72,7 +72,7 @@ Public Class DAClass
     ''' <summary>
     ''' 获取字段
     ''' </summary>
-    Public Function GetFileds(ByVal strTable As String, ByVal strschema As String) As DataTable
+    Public Function GetFields(ByVal strTable As String, ByVal strschema As String) As DataTable
         Try
             Dim retable As New DataTable
             ' Integer types are reported as INT and DECIMAL and DOUBLE as DOUBLE; other types keep

@@ -136,9 +136,9 @@ Public Class xmlOpt
             rootNode = XElement.Load(path)
             ' Exact, case-sensitive match on ID, so pass the upper-case form; every Record this
             ' class writes has an ID attribute.
-            Dim xel1 = From traget As XElement In rootNode.Descendants("Record")
-                     Where traget.Attribute("ID").Value = id
-                     Select traget
+            Dim xel1 = From target As XElement In rootNode.Descendants("Record")
+                     Where target.Attribute("ID").Value = id
+                     Select target
             ' Every matching Record is updated, and each must have all six child elements. With no
             ' match, the file is still rewritten unchanged.
             For Each xe As XElement In xel1
@@ -166,9 +166,9 @@ Public Class xmlOpt
     Public Sub DeleteNode(ByVal id As String)
         Try
             rootNode = XElement.Load(path)
-            Dim xel1 = From traget As XElement In rootNode.Descendants("Record")
-                     Where traget.Attribute("ID").Value = id
-                     Select traget
+            Dim xel1 = From target As XElement In rootNode.Descendants("Record")
+                     Where target.Attribute("ID").Value = id
+                     Select target
             ' Remove copies the matches into a list before detaching them, so removing does not
             ' disturb the running query.
             xel1.Remove()
