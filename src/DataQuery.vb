@@ -37,7 +37,7 @@ Public Class DataQuery
     End Sub
 
     Private Sub DataQuery_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Me.Text = My.Application.Info.Title.ToString & " " & My.Application.Info.Version.ToString
+        Me.Text = My.Application.Info.Title & " " & My.Application.Info.Version.ToString
         '--------默认1个DataRow
         Dim drRow As DataRow
         Try
@@ -149,7 +149,6 @@ Public Class DataQuery
             Try
                 ' If a step below throws, objData stays set, and FormClosed disposes it.
                 objData = New DAClass(UserID, PassWord, PortNo, DataBase, HostName)
-                dt = New DataTable()
                 dt = objData.Gettabschema()
                 cboDB.Items.Add("Select DB")
                 For i As Integer = 0 To dt.Rows.Count - 1
@@ -181,7 +180,6 @@ Public Class DataQuery
         Else
             Try
                 Using objData As New DAClass(UserID, PassWord, PortNo, DataBase, HostName)
-                    dt = New DataTable()
                     dt = objData.GetTableName(cboDB.SelectedItem)
                     cboTable.Items.Add("Select Table")
                     For i As Integer = 0 To dt.Rows.Count - 1
@@ -209,7 +207,6 @@ Public Class DataQuery
         Else
             Try
                 Using objData As New DAClass(UserID, PassWord, PortNo, DataBase, HostName)
-                    dt = New DataTable()
                     dt = objData.GetFields(cboTable.SelectedItem, cboDB.SelectedItem)
 
                     For i As Integer = 0 To dt.Rows.Count - 1
@@ -244,7 +241,6 @@ Public Class DataQuery
             Using objData As New DAClass(UserID, PassWord, PortNo, DataBase, HostName)
                 ' Fetches at most 100 rows. Schema names are trimmed before use.
                 mySQL = "Select " & Optfields(chkOutputField) & " From " & Trim(cboDB.SelectedItem) & "." & cboTable.SelectedItem & " FETCH FIRST 100 ROWS ONLY"
-                dt = New DataTable()
                 dt = objData.SqlQueryDBtable(mySQL)
                 DataGridView1.DataSource = dt
                 dt.Dispose() : dt = Nothing
@@ -262,7 +258,6 @@ Public Class DataQuery
             Me.Cursor = Cursors.WaitCursor
             Using objData As New DAClass(UserID, PassWord, PortNo, DataBase, HostName)
                 mySQL = txtInputSql.Text
-                dt = New DataTable()
                 dt = objData.SqlQueryDBtable(mySQL)
                 DataGridView1.DataSource = dt
                 dt.Dispose() : dt = Nothing
@@ -427,10 +422,10 @@ Public Class DataQuery
                 ' Each query item reads "COLNAME (typename)", so the piece before the parenthesis
                 ' is the column name with a trailing space, which Trim drops for the SQL.
                 arrC = chkQueryField.CheckedItems(i).ToString.Split("()")
-                mySQL &= arrC(0).ToString.Trim & "=? and "
+                mySQL &= arrC(0).Trim & "=? and "
                 ' This name keeps the trailing space. It becomes the parameter name, so
                 ' AddParameter and the Parameters(...) lookup must use the same untrimmed text.
-                OutPut &= arrC(0).ToString & ","
+                OutPut &= arrC(0) & ","
             Next i
             OutPut = OutPut.Substring(0, OutPut.Length - 1)
             mySQL2 = OutPut.Split(",")
@@ -457,11 +452,11 @@ Public Class DataQuery
                             Dim strArray As String() = txtInputValue.Lines(i).Split(",")
                             ' Blank or whitespace-only lines, and lines with fewer values than
                             ' keys, are skipped.
-                            If txtInputValue.Lines(i).ToString.Trim <> Nothing AndAlso strArray.Length >= mySQL2.Length Then
+                            If txtInputValue.Lines(i).Trim <> Nothing AndAlso strArray.Length >= mySQL2.Length Then
                                 ' The bound comes from the first line, which btnsubmit checked
                                 ' holds one value per key; extra values on a later line are left out.
-                                For j As Integer = 0 To (txtInputValue.Lines(0).ToString.Split(",").Length - 1)
-                                    objData.Command.Parameters(mySQL2(j)).Value = strArray(j).ToString.Trim
+                                For j As Integer = 0 To (txtInputValue.Lines(0).Split(",").Length - 1)
+                                    objData.Command.Parameters(mySQL2(j)).Value = strArray(j).Trim
                                 Next j
                                 ' OLE DB binds "?" by position. Parameters are added in
                                 ' checked-key order, the same order as the placeholders, so each
@@ -495,8 +490,8 @@ Public Class DataQuery
             OutPut = Nothing
             For i As Integer = 0 To chkQueryField.CheckedItems.Count - 1
                 arrC = chkQueryField.CheckedItems(i).ToString.Split("()")
-                mySQL &= arrC(0).ToString.Trim & "=? and "
-                OutPut &= arrC(0).ToString & ","
+                mySQL &= arrC(0).Trim & "=? and "
+                OutPut &= arrC(0) & ","
             Next i
             OutPut = OutPut.Substring(0, OutPut.Length - 1)
             mySQL2 = OutPut.Split(",")
@@ -525,7 +520,7 @@ Public Class DataQuery
                                     str = OutPut.Split(",")
                                     If OutPut.Trim <> Nothing AndAlso str.Length >= mySQL2.Length Then
                                         For t As Integer = 0 To mySQL2.Length - 1
-                                            .Command.Parameters(mySQL2(t)).Value = str(t).ToString.Trim
+                                            .Command.Parameters(mySQL2(t)).Value = str(t).Trim
                                         Next
                                         MydbReader = .Command.ExecuteReader
                                         ' Values are written as they come; any comma inside a value
@@ -570,11 +565,11 @@ Public Class DataQuery
                     SteWrite.WriteLine(Optfields(chkOutputField))
                     For i As Integer = 0 To txtInputValue.Lines.Count - 1
                         Dim strArray As String() = txtInputValue.Lines(i).Split(",")
-                        If txtInputValue.Lines(i).ToString.Trim <> Nothing AndAlso strArray.Length >= chkQueryField.CheckedItems.Count Then
+                        If txtInputValue.Lines(i).Trim <> Nothing AndAlso strArray.Length >= chkQueryField.CheckedItems.Count Then
                             mySQL = "Select " & Optfields(chkOutputField) & " From " & cboDB.SelectedItem.ToString.Trim & "." & Trim(cboTable.SelectedItem) & " where "
                             For j As Integer = 0 To chkQueryField.CheckedItems.Count - 1
                                 arrC = chkQueryField.CheckedItems(j).ToString.Split("()")
-                                mySQL &= arrC(0).ToString.Trim & "=? and "
+                                mySQL &= arrC(0).Trim & "=? and "
 
                             Next j
                             ' Extra conditions follow the last "and ", so they must form one
@@ -586,10 +581,10 @@ Public Class DataQuery
                             objData.InitializeCommand()
                             For j As Integer = 0 To chkQueryField.CheckedItems.Count - 1
                                 arrC = chkQueryField.CheckedItems(j).ToString.Split("()")
-                                objData.AddParameter(arrC(0).ToString, Nothing)
+                                objData.AddParameter(arrC(0), Nothing)
                                 ' Values are taken by key position; a line with fewer values
                                 ' than checked keys was skipped above.
-                                objData.Command.Parameters(arrC(0).ToString).Value = strArray(j).Trim
+                                objData.Command.Parameters(arrC(0)).Value = strArray(j).Trim
                             Next j
                             MydbReader = objData.Command.ExecuteReader
                             While MydbReader.HasRows AndAlso MydbReader.Read()
