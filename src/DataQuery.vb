@@ -297,8 +297,8 @@ Public Class DataQuery
                 Next
                 demoStr.AppendLine()
             Next
-            ' GetEncoding(0) gives the system default ANSI code page, not UTF-8.
-            My.Computer.FileSystem.WriteAllText(Myfile.FileName, demoStr.ToString, False, System.Text.Encoding.GetEncoding(0))
+            ' Encoding.Default is the system's ANSI code page, not UTF-8.
+            My.Computer.FileSystem.WriteAllText(Myfile.FileName, demoStr.ToString, False, System.Text.Encoding.Default)
             MsgBox("保存成功")
             demoStr = Nothing
         End If
