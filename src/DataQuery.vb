@@ -413,7 +413,7 @@ Public Class DataQuery
     Private Sub GetResults(ByVal path As String)
         Dim OutPut As String
         Dim arrC As String()
-        Dim mySQL2 As String()
+        Dim keyNames As String()
 
         If RdoinputValue.Checked = True Then
             mySQL = "Select " & Optfields(chkOutputField) & " From " & cboDB.SelectedItem.ToString.Trim & "." & Trim(cboTable.SelectedItem) & " where "
@@ -428,7 +428,7 @@ Public Class DataQuery
                 OutPut &= arrC(0) & ","
             Next i
             OutPut = OutPut.Substring(0, OutPut.Length - 1)
-            mySQL2 = OutPut.Split(",")
+            keyNames = OutPut.Split(",")
 
             ' Cuts the last "and " (4 characters). Example: "where A=? and B=? and " becomes
             ' "where A=? and B=? ".
@@ -439,10 +439,10 @@ Public Class DataQuery
                     .SQL = mySQL
                     .InitializeCommand()
                     .OpenConnection()
-                    For i As Integer = 0 To mySQL2.Length - 1
+                    For i As Integer = 0 To keyNames.Length - 1
                         ' Parameters are created once with no value. Each input line then only
                         ' overwrites their values on the same command.
-                        .AddParameter(mySQL2(i), Nothing)
+                        .AddParameter(keyNames(i), Nothing)
                     Next i
                     Using SteWrite As New IO.StreamWriter(path)
                         ' The header is the same column list used in the SELECT, so header and
@@ -452,11 +452,11 @@ Public Class DataQuery
                             Dim strArray As String() = txtInputValue.Lines(i).Split(",")
                             ' Blank or whitespace-only lines, and lines with fewer values than
                             ' keys, are skipped.
-                            If txtInputValue.Lines(i).Trim <> Nothing AndAlso strArray.Length >= mySQL2.Length Then
+                            If txtInputValue.Lines(i).Trim <> Nothing AndAlso strArray.Length >= keyNames.Length Then
                                 ' The bound comes from the first line, which btnsubmit checked
                                 ' holds one value per key; extra values on a later line are left out.
                                 For j As Integer = 0 To (txtInputValue.Lines(0).Split(",").Length - 1)
-                                    objData.Command.Parameters(mySQL2(j)).Value = strArray(j).Trim
+                                    objData.Command.Parameters(keyNames(j)).Value = strArray(j).Trim
                                 Next j
                                 ' OLE DB binds "?" by position. Parameters are added in
                                 ' checked-key order, the same order as the placeholders, so each
@@ -494,7 +494,7 @@ Public Class DataQuery
                 OutPut &= arrC(0) & ","
             Next i
             OutPut = OutPut.Substring(0, OutPut.Length - 1)
-            mySQL2 = OutPut.Split(",")
+            keyNames = OutPut.Split(",")
             mySQL = mySQL.Substring(0, mySQL.Length - 4)
             Try
                 Me.Cursor = Cursors.WaitCursor
@@ -503,8 +503,8 @@ Public Class DataQuery
                         .SQL = mySQL
                         .InitializeCommand()
                         .OpenConnection()
-                        For op As Integer = 0 To mySQL2.Length - 1
-                            .AddParameter(mySQL2(op), Nothing)
+                        For op As Integer = 0 To keyNames.Length - 1
+                            .AddParameter(keyNames(op), Nothing)
                         Next
                         Using SteWrite As New IO.StreamWriter(path)
                             SteWrite.WriteLine(Optfields(chkOutputField))
@@ -518,9 +518,9 @@ Public Class DataQuery
                                     ' file. As with typed values, blank lines and lines with fewer
                                     ' values than keys are skipped, and extra values left out.
                                     str = OutPut.Split(",")
-                                    If OutPut.Trim <> Nothing AndAlso str.Length >= mySQL2.Length Then
-                                        For t As Integer = 0 To mySQL2.Length - 1
-                                            .Command.Parameters(mySQL2(t)).Value = str(t).Trim
+                                    If OutPut.Trim <> Nothing AndAlso str.Length >= keyNames.Length Then
+                                        For t As Integer = 0 To keyNames.Length - 1
+                                            .Command.Parameters(keyNames(t)).Value = str(t).Trim
                                         Next
                                         MydbReader = .Command.ExecuteReader
                                         ' Values are written as they come; any comma inside a value
