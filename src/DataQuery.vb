@@ -453,9 +453,8 @@ Public Class DataQuery
                             ' Blank or whitespace-only lines, and lines with fewer values than
                             ' keys, are skipped.
                             If txtInputValue.Lines(i).Trim <> Nothing AndAlso strArray.Length >= keyNames.Length Then
-                                ' The bound comes from the first line, which btnsubmit checked
-                                ' holds one value per key; extra values on a later line are left out.
-                                For j As Integer = 0 To (txtInputValue.Lines(0).Split(",").Length - 1)
+                                ' One value per key; extra values on a later line are left out.
+                                For j As Integer = 0 To keyNames.Length - 1
                                     objData.Command.Parameters(keyNames(j)).Value = strArray(j).Trim
                                 Next j
                                 ' OLE DB binds "?" by position. Parameters are added in
